@@ -75,22 +75,14 @@ Public Class Form1Tests
 
     <Fact>
     Public Sub EntryRules_LetThroughOnlyDigitsAndBackspace()
-        Dim Pressed = Function(szHandler As String, cKey As Char) As Boolean
-                          Dim oArgs As New KeyPressEventArgs(cKey)
-                          GetType(Form1).GetMethod(szHandler, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(oForm, {oForm, oArgs})
-                          Return Not oArgs.Handled
-                      End Function
-        For Each cKey As Char In "09afAF" & ChrW(8)
-            Assert.True(Pressed("Check_Is_Hex", cKey))
-        Next
-        For Each cKey As Char In "gG x"
-            Assert.False(Pressed("Check_Is_Hex", cKey))
-        Next
-        For Each cKey As Char In "09" & ChrW(8)
-            Assert.True(Pressed("Check_Is_Dec", cKey))
-        Next
-        For Each cKey As Char In "aF "
-            Assert.False(Pressed("Check_Is_Dec", cKey))
+        ' Each handler, keys it is given, and whether they go through to the box.
+        For Each oCase In {("Check_Is_Hex", "09afAF" & ChrW(8), True), ("Check_Is_Hex", "gG x", False),
+                           ("Check_Is_Dec", "09" & ChrW(8), True), ("Check_Is_Dec", "aF ", False)}
+            For Each cKey As Char In oCase.Item2
+                Dim oArgs As New KeyPressEventArgs(cKey)
+                GetType(Form1).GetMethod(oCase.Item1, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(oForm, {oForm, oArgs})
+                Assert.Equal(oCase.Item3, Not oArgs.Handled)
+            Next
         Next
 
         Find(Of CheckBox)("Check_29").Checked = True
