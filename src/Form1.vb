@@ -19,6 +19,7 @@ Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArg
     If (usRetCode <> PISOCAN_Net.PISOCAN.ErrCode.NoError) Then
         MessageBox.Show("CAN_ActiveBoard error!  Code: " + usRetCode.ToString())
         Me.Close()
+        Return
     End If
 
     'Reset Port 1
@@ -26,6 +27,7 @@ Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArg
     If (usRetCode <> PISOCAN_Net.PISOCAN.ErrCode.NoError) Then
         MessageBox.Show("CAN_Reset Port 1 error!  Code: " + usRetCode.ToString())
         Me.Close()
+        Return
     End If
 
     'Reset Port 2
@@ -33,6 +35,7 @@ Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArg
     If (usRetCode <> PISOCAN_Net.PISOCAN.ErrCode.NoError) Then
         MessageBox.Show("CAN_Reset Port 2 error!  Code: " + usRetCode.ToString())
         Me.Close()
+        Return
     End If
 
     'Initial Port 1
@@ -40,6 +43,7 @@ Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArg
     If (usRetCode <> PISOCAN_Net.PISOCAN.ErrCode.NoError) Then
         MessageBox.Show("CAN_Init Port 1 error!  Code: " + usRetCode.ToString())
         Me.Close()
+        Return
     End If
 
     'Config Port 1
@@ -47,6 +51,7 @@ Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArg
     If (usRetCode <> PISOCAN_Net.PISOCAN.ErrCode.NoError) Then
         MessageBox.Show("CAN_Config Port 1 error!  Code: " + usRetCode.ToString())
         Me.Close()
+        Return
     End If
 
     'Initial Port 2
@@ -54,6 +59,7 @@ Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArg
     If (usRetCode <> PISOCAN_Net.PISOCAN.ErrCode.NoError) Then
         MessageBox.Show("CAN_Init Port 2 error!  Code: " + usRetCode.ToString())
         Me.Close()
+        Return
     End If
 
     'Config Port 2
@@ -61,6 +67,7 @@ Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArg
     If (usRetCode <> PISOCAN_Net.PISOCAN.ErrCode.NoError) Then
         MessageBox.Show("CAN_Config Port 2 error!  Code: " + usRetCode.ToString())
         Me.Close()
+        Return
     End If
 
     SystemFreq = PISOCAN_Net.PISOCAN.CAN_GetSystemFreq()
@@ -69,6 +76,7 @@ Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArg
         ' Setting SystemFreq to 1 keeps the timestamp division from dividing by zero.
         SystemFreq = 1
         Me.Close()
+        Return
     End If
     'Enable timer
     timer1.Enabled = True
@@ -141,16 +149,22 @@ Private Sub Btn_Send_Click(ByVal sender As System.Object, ByVal e As System.Even
     Dim aText() As TextBox = {Text_D0, Text_D1, Text_D2, Text_D3, _
     Text_D4, Text_D5, Text_D6, Text_D7}
 
-    ulID = Convert.ToUInt32(Text_ID.Text, 16)
-    ' A checked box becomes 1 and an unchecked box becomes 0.
-    ucExtend = Convert.ToByte(Check_29.Checked)
-    ucRtr = Convert.ToByte(Text_Rtr.Text)
-    ucDlc = Convert.ToByte(Text_Len.Text)
+    Try
+        ulID = Convert.ToUInt32(Text_ID.Text, 16)
+        ' A checked box becomes 1 and an unchecked box becomes 0.
+        ucExtend = Convert.ToByte(Check_29.Checked)
+        ucRtr = Convert.ToByte(Text_Rtr.Text)
+        ucDlc = Convert.ToByte(Text_Len.Text)
 
-    ' All eight data boxes are parsed whatever the DLC is, so each must hold valid hex.
-    For ucByte = 0 To PISOCAN_Net.PISOCAN.MSG_MAX_DATA_LEN - 1
-        aucData(ucByte) = Convert.ToByte(aText(ucByte).Text, 16)
-    Next
+        ' All eight data boxes are parsed whatever the DLC is, so each must hold valid hex.
+        For ucByte = 0 To PISOCAN_Net.PISOCAN.MSG_MAX_DATA_LEN - 1
+            aucData(ucByte) = Convert.ToByte(aText(ucByte).Text, 16)
+        Next
+    Catch ex As Exception
+        ' An empty box or a value too large for its field is reported, and nothing is sent.
+        MessageBox.Show("Send data error!  " + ex.Message)
+        Return
+    End Try
 
     'Send Msg via port 1
     usRetCode = PISOCAN_Net.PISOCAN.CAN_SendWithoutStruct(B0, P1, ucExtend, ulID, ucRtr, ucDlc, aucData)

@@ -44,6 +44,17 @@ Public Class Form1Tests
 
     <Fact>
     Public Sub SendThenReceive_ListsTheFramesSent()
+        ' An empty DLC box is reported in a message box, closed here by a timer, and nothing is sent.
+        Dim oBox As Form = Nothing
+        Dim oTimer As New Timer With {.Interval = 100, .Enabled = True}
+        AddHandler oTimer.Tick, Sub()
+                                    oBox = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) Not TypeOf f Is Form1)
+                                    If oBox IsNot Nothing Then oBox.Close() : oTimer.Dispose()
+                                End Sub
+        SetFrame("123", "0", "", {"11", "22", "33", "44", "55", "66", "77", "88"})
+        Find(Of Button)("Btn_Send").PerformClick()
+        Assert.NotNull(oBox)
+
         SetFrame("123", "0", "8", {"11", "22", "33", "44", "55", "66", "77", "88"})
         Find(Of Button)("Btn_Send").PerformClick()
         Find(Of CheckBox)("Check_29").Checked = True
