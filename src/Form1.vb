@@ -9,7 +9,7 @@ Public Const P2 As Byte = 2
 ''' </summary>
 Private SystemFreq As ULong
 
-#Region "º@°ĘŇ"
+#Region "Start and close"
 
 Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
     Dim usRetCode As UShort
@@ -98,7 +98,7 @@ End Sub
 
 #End Region
 
-#Region "­Ť¶×Ş˝"
+#Region "Entry, send and receive"
 
 Private Sub Check_29_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Check_29.CheckedChanged
     If (Check_29.Checked = True) Then
@@ -182,8 +182,8 @@ Private Sub Btn_Receive_Click(ByVal sender As System.Object, ByVal e As System.E
     Dim aucData As Byte() = New Byte(PISOCAN_Net.PISOCAN.MSG_MAX_DATA_LEN) {}
     Dim szBuf As String
 
-    ' The list is cleared on each press, so it shows only this batch and the index restarts at
-    ' 0.
+    ' The list is cleared on each press, so it shows only this batch and the index
+    ' restarts at 0.
     List_Receive.Items.Clear()
     'Get number of message
     usCount = PISOCAN_Net.PISOCAN.CAN_RxMsgCount(B0, P2)
@@ -227,7 +227,7 @@ End Sub
 
 #End Region
 
-#Region "®É°Ę"
+#Region "Status timer"
 
 Private Sub timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles timer1.Tick
     Dim usRetCode As UShort
