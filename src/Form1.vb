@@ -123,8 +123,8 @@ End Sub
 Private Const DecString As String = "1234567890"
 Private Sub Check_Is_Dec(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text_Rtr.KeyPress, Text_Len.KeyPress
     If DecString.IndexOf(e.KeyChar) = -1 Then
-        ' Code 8 is Backspace, which is let through so entered digits can still be deleted.
-        If Convert.ToInt16(e.KeyChar) <> 8 Then
+        ' Backspace is let through so entered digits can still be deleted.
+        If e.KeyChar <> ControlChars.Back Then
             e.Handled = True
         End If
     End If
@@ -133,7 +133,7 @@ End Sub
 Private Const HexString As String = "1234567890ABCDEFabcdef"
 Private Sub Check_Is_Hex(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text_ID.KeyPress, Text_D0.KeyPress, Text_D1.KeyPress, Text_D2.KeyPress, Text_D3.KeyPress, Text_D4.KeyPress, Text_D5.KeyPress, Text_D6.KeyPress, Text_D7.KeyPress
     If HexString.IndexOf(e.KeyChar) = -1 Then
-        If Convert.ToInt16(e.KeyChar) <> 8 Then
+        If e.KeyChar <> ControlChars.Back Then
             e.Handled = True
         End If
     End If

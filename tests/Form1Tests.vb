@@ -87,8 +87,8 @@ Public Class Form1Tests
     <Fact>
     Public Sub EntryRules_LetThroughOnlyDigitsAndBackspace()
         ' Each handler, keys it is given, and whether they go through to the box.
-        For Each oCase In {("Check_Is_Hex", "09afAF" & ChrW(8), True), ("Check_Is_Hex", "gG x", False),
-                           ("Check_Is_Dec", "09" & ChrW(8), True), ("Check_Is_Dec", "aF ", False)}
+        For Each oCase In {("Check_Is_Hex", "09afAF" & ControlChars.Back, True), ("Check_Is_Hex", "gG x", False),
+                           ("Check_Is_Dec", "09" & ControlChars.Back, True), ("Check_Is_Dec", "aF ", False)}
             For Each cKey As Char In oCase.Item2
                 Dim oArgs As New KeyPressEventArgs(cKey)
                 GetType(Form1).GetMethod(oCase.Item1, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(oForm, {oForm, oArgs})
