@@ -177,7 +177,7 @@ End Sub
 Private Sub Btn_Receive_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Receive.Click
     Dim usRetCode As UShort
     Dim usCount As UShort, usIndex As UShort, usJndex As UShort
-    Dim ucCanNum As Byte, ulID As UInt32, ulTime_S As UInt32, ulTime_MS As UInt32
+    Dim ucMode As Byte, ulID As UInt32, ulTimeHigh As UInt32, ulTimeLow As UInt32
     Dim ucRtr As Byte, ucDlc As Byte, ulTime As ULong
     Dim aucData As Byte() = New Byte(PISOCAN_Net.PISOCAN.MSG_MAX_DATA_LEN) {}
     Dim szBuf As String
@@ -195,19 +195,19 @@ Private Sub Btn_Receive_Click(ByVal sender As System.Object, ByVal e As System.E
     End If
 
     For usJndex = 0 To usCount - 1
-        usRetCode = PISOCAN_Net.PISOCAN.CAN_ReceiveWithoutStruct(B0, P2, ucCanNum, ulID, ucRtr, ucDlc, aucData, ulTime_S, ulTime_MS)
+        usRetCode = PISOCAN_Net.PISOCAN.CAN_ReceiveWithoutStruct(B0, P2, ucMode, ulID, ucRtr, ucDlc, aucData, ulTimeHigh, ulTimeLow)
         If (usRetCode <> PISOCAN_Net.PISOCAN.ErrCode.NoError) Then
             MessageBox.Show("CAN_ReceiveMsg error!  Code: " + usRetCode.ToString())
             Exit For
         End If
 
-        ulTime = ulTime_S
+        ulTime = ulTimeHigh
         ' The two 32-bit values are joined as the high and low halves of one 64-bit tick
-        ' count. For example, ulTime_S = 1 and ulTime_MS = 5 give 4294967301.
-        ulTime = ((ulTime << 32) And &HFFFFFFFF00000000UL) + ulTime_MS
+        ' count. For example, ulTimeHigh = 1 and ulTimeLow = 5 give 4294967301.
+        ulTime = ((ulTime << 32) And &HFFFFFFFF00000000UL) + ulTimeLow
         ' The ID width comes from Text_ID.MaxLength, so it follows the checkbox (3 or 8 hex
         ' digits), not the received frame.
-        szBuf = usJndex.ToString() + "  Mode:" + ucCanNum.ToString() + "  ID:" + ulID.ToString("X" + Text_ID.MaxLength.ToString()) + "  RTR:" + ucRtr.ToString() + "  DLC:" + ucDlc.ToString() + "  Data(hex): "
+        szBuf = usJndex.ToString() + "  Mode:" + ucMode.ToString() + "  ID:" + ulID.ToString("X" + Text_ID.MaxLength.ToString()) + "  RTR:" + ucRtr.ToString() + "  DLC:" + ucDlc.ToString() + "  Data(hex): "
 
         ' Same reason as above: a DLC of 0 would make the bound -1, which does not fit the
         ' UShort counter.
@@ -219,7 +219,7 @@ Private Sub Btn_Receive_Click(ByVal sender As System.Object, ByVal e As System.E
 
         ' Ticks divided by SystemFreq give seconds, shown with six decimals. For example,
         ' 2000000 ticks at SystemFreq 1000000 prints 2.000000.
-        szBuf = szBuf + "TimeStamp = " + (Convert.ToDouble(ulTime) / Convert.ToDouble(SystemFreq)).ToString("f6")
+        szBuf = szBuf + "TimeStamp = " + (ulTime / SystemFreq).ToString("f6")
 
         List_Receive.Items.Add(szBuf)
     Next
